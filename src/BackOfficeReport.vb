@@ -10,7 +10,7 @@ Namespace POSBackOfficeReport
 
         Public Function GetLanguageText(ByVal dtLangData As DataTable, ByVal TextID As Integer, ByVal LangColumnName As String, ByVal DefaultText As String) As String
             Dim foundRows() As DataRow = dtLangData.Select("TextID = '" & TextID & "'")
-            If foundRows.Length = 0 OrElse Not dtLangData.Columns.Contains(LangColumnName) OrElse IsDBNull(foundRows(0)(LangColumnName)) Then
+            If foundRows.Length = 0 OrElse IsDBNull(foundRows(0)(LangColumnName)) Then
                 Return DefaultText
             End If
             Return foundRows(0)(LangColumnName)
