@@ -22,7 +22,7 @@ Partial Public Class LinkOtherSystem_LinkiNetLogaSetting
     Dim FormatObject As New FormatClass
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        If (CInt(User.Identity.IsAuthenticated) <= 0 And Session("LinkToiNetLogaSetting")) Or (ConfigurationManager.AppSettings("ForTestData") = "1") Then
+        If (User.Identity.IsAuthenticated And Session("LinkToiNetLogaSetting")) Or (ConfigurationManager.AppSettings("ForTestData") = "1") Then
             Try
                 objCnn = dbUtil.EstablishConnection
                 SetLangaugeDataTable()
@@ -64,7 +64,7 @@ Partial Public Class LinkOtherSystem_LinkiNetLogaSetting
                 End If
 
             Catch ex As Exception
-
+                dvErrorMsg.InnerHtml = ex.ToString
             End Try
         End If
 

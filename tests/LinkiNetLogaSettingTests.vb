@@ -63,6 +63,14 @@ Public Class LinkiNetLogaSettingTests
     End Function
 
     <Fact>
+    Public Async Function OpenThatFailsShowsError() As Task
+        Query("INSERT INTO iNetLogaConfig VALUES (1, 'http://loga.test/ws', 'shop', 'secret', 'C-77', NULL)")
+        Dim html As String = Await client.GetStringAsync(PageUrl)
+
+        Assert.Contains("<div id=""dvErrorMsg"">System.InvalidCastException", html)
+    End Function
+
+    <Fact>
     Public Async Function SaveWritesSettingsAndShowsUpdated() As Task
         Dim html As String = Await Save("C-88")
 
