@@ -201,9 +201,9 @@ Partial Public Class LinkOtherSystem_LinkiNetLogaSetting
     '''<remarks>
     '''Auto-generated property.
     '''</remarks>
-    Protected ReadOnly Property ApplicationInstance() As Global.ASP.GlobalParam
+    Protected ReadOnly Property ApplicationInstance() As Global.ASP.global_asax
         Get
-            Return CType(Context.ApplicationInstance, Global.ASP.GlobalParam)
+            Return CType(Context.ApplicationInstance, Global.ASP.global_asax)
         End Get
     End Property
 

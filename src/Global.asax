@@ -1,1 +1,0 @@
-<%@ Application Language="vb" Inherits="ASP.GlobalParam" %>
