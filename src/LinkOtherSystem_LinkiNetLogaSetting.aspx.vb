@@ -34,31 +34,31 @@ Partial Public Class LinkOtherSystem_LinkiNetLogaSetting
 
                     LoadMemberGroupIntoCombo()
 
-                    Dim dtTicketSetting As DataTable = GetiNetLogaConfig(dbUtil, objCnn)
-                    If dtTicketSetting.Rows.Count = 0 Then
+                    Dim dtiNetLogaConfig As DataTable = GetiNetLogaConfig(dbUtil, objCnn)
+                    If dtiNetLogaConfig.Rows.Count = 0 Then
                         txtURL.Text = ""
                         txtUserName.Text = ""
                         txtPassword.Text = ""
                         txtLogaCardID.Text = ""
                     Else
-                        If IsDBNull(dtTicketSetting.Rows(0)("WebService_URL")) Then
-                            dtTicketSetting.Rows(0)("WebService_URL") = ""
+                        If IsDBNull(dtiNetLogaConfig.Rows(0)("WebService_URL")) Then
+                            dtiNetLogaConfig.Rows(0)("WebService_URL") = ""
                         End If
-                        If IsDBNull(dtTicketSetting.Rows(0)("WebService_UserName")) Then
-                            dtTicketSetting.Rows(0)("WebService_UserName") = ""
+                        If IsDBNull(dtiNetLogaConfig.Rows(0)("WebService_UserName")) Then
+                            dtiNetLogaConfig.Rows(0)("WebService_UserName") = ""
                         End If
-                        If IsDBNull(dtTicketSetting.Rows(0)("WebService_Password")) Then
-                            dtTicketSetting.Rows(0)("WebService_Password") = ""
+                        If IsDBNull(dtiNetLogaConfig.Rows(0)("WebService_Password")) Then
+                            dtiNetLogaConfig.Rows(0)("WebService_Password") = ""
                         End If
-                        If IsDBNull(dtTicketSetting.Rows(0)("LogaCardID")) Then
-                            dtTicketSetting.Rows(0)("LogaCardID") = ""
+                        If IsDBNull(dtiNetLogaConfig.Rows(0)("LogaCardID")) Then
+                            dtiNetLogaConfig.Rows(0)("LogaCardID") = ""
                         End If
 
-                        txtURL.Text = dtTicketSetting.Rows(0)("WebService_URL")
-                        txtUserName.Text = dtTicketSetting.Rows(0)("WebService_UserName")
-                        txtPassword.Text = dtTicketSetting.Rows(0)("WebService_Password")
-                        txtLogaCardID.Text = dtTicketSetting.Rows(0)("LogaCardID")
-                        cboDefaultMemberGroup.SelectedValue = dtTicketSetting.Rows(0)("DefaultAddMemberGroupID")
+                        txtURL.Text = dtiNetLogaConfig.Rows(0)("WebService_URL")
+                        txtUserName.Text = dtiNetLogaConfig.Rows(0)("WebService_UserName")
+                        txtPassword.Text = dtiNetLogaConfig.Rows(0)("WebService_Password")
+                        txtLogaCardID.Text = dtiNetLogaConfig.Rows(0)("LogaCardID")
+                        cboDefaultMemberGroup.SelectedValue = dtiNetLogaConfig.Rows(0)("DefaultAddMemberGroupID")
 
                     End If
                 End If
